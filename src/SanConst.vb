@@ -4,17 +4,17 @@
 ''' </summary>
 Public Class SanConst
     'パス群
-    Public Shared PATH_SanNetINI As String = "userdata\SanNetINI.xml"
+    Public Shared PATH_SanNetINI As String = "userdata/SanNetINI.xml"
     ''' <summary>
     ''' Paths are relative, so they resolve against the process's current working directory at the
     ''' time of use.
     ''' </summary>
-    Public Shared PATH_country As String = "data\country.xml"
-    Public Shared PATH_Chara As String = "data\chara.xml"
-    Public Shared PATH_CharaInfo As String = "userdata\charaInfo.xml"
-    Public Shared PATH_Login As String = "data\Login.xml"
-    Public Shared PATH_Laws As String = "userdata\Laws.xml"
-    Public Shared PATH_AppoSentence As String = "userdata\AppoSentence.xml"
+    Public Shared PATH_country As String = "data/country.xml"
+    Public Shared PATH_Chara As String = "data/chara.xml"
+    Public Shared PATH_CharaInfo As String = "userdata/charaInfo.xml"
+    Public Shared PATH_Login As String = "data/Login.xml"
+    Public Shared PATH_Laws As String = "userdata/Laws.xml"
+    Public Shared PATH_AppoSentence As String = "userdata/AppoSentence.xml"
     Public Shared PATH_Design As String = ""
     'ノードパス群
     Public Shared Nodes_AppoSentence As String = "/Sangokusi/AppoSentence"

@@ -130,7 +130,7 @@ Module SanFuncs
         End If
 
         '見た目覚え書きの初期化ファイル ----------------------------
-        If Not (IO.File.Exists("userdata\DesignINI.xml") = True) Then		'存在しない
+        If Not (IO.File.Exists("userdata/DesignINI.xml") = True) Then		'存在しない
             makeDesignINI()                                     '新規に作成
         End If
     End Sub
@@ -358,7 +358,7 @@ Module SanFuncs
 
         ' Only writes defaults when the file is missing; save_DesignINI later overwrites it with
         ' the current DS_Design.
-        If Not (IO.File.Exists("userdata\DesignINI.xml") = True) Then		'存在しない
+        If Not (IO.File.Exists("userdata/DesignINI.xml") = True) Then		'存在しない
             DS_Design.Tables.Clear()
             dt = DS_Design.Tables.Add("Design")
             With dt.Columns
@@ -385,7 +385,7 @@ Module SanFuncs
             dr("文字数") = "40"
             dt.Rows.Add(dr)
 
-            XMLFuncs.DStoXML(DS_Design, "userdata\DesignINI.xml", "")
+            XMLFuncs.DStoXML(DS_Design, "userdata/DesignINI.xml", "")
 
         End If
     End Sub
@@ -419,7 +419,7 @@ Module SanFuncs
         Try
             ' Any exception from f_download is reported as a connection failure and ends the
             ' update.
-            f_download(ServerURL & "index.cgi", "dl\Login.txt", "")
+            f_download(ServerURL & "index.cgi", "dl/Login.txt", "")
         Catch ex As Exception
             MessageBox.Show("サーバーに接続できませんでした。")
             Exit Sub
@@ -430,7 +430,7 @@ Module SanFuncs
         Try
             ' Encoding.Default is the system ANSI code page; the page must be decodable with it
             ' for the Japanese markers to match.
-            sr = New IO.StreamReader("dl\Login.txt", System.Text.Encoding.Default)
+            sr = New IO.StreamReader("dl/Login.txt", System.Text.Encoding.Default)
 
             ' This first line is only echoed to the console and never parsed, because the loop
             ' reads the next line before examining anything.
@@ -528,8 +528,8 @@ Module SanFuncs
             ' in dl.
             sr.Close()
             'ダウンロードファイルの削除
-            If (IO.File.Exists("dl\Login.txt") = True) Then
-                IO.File.Delete("dl\Login.txt")
+            If (IO.File.Exists("dl/Login.txt") = True) Then
+                IO.File.Delete("dl/Login.txt")
             End If
         End Try
 
@@ -568,7 +568,7 @@ Module SanFuncs
 
         '取得 ----------------------------------------------------
         Try
-            f_download(ServerURL & "ranking.cgi", "dl\chara.txt", "")
+            f_download(ServerURL & "ranking.cgi", "dl/chara.txt", "")
         Catch ex As Exception
             MessageBox.Show("サーバーに接続できませんでした。")
             Exit Sub
@@ -577,7 +577,7 @@ Module SanFuncs
         '解析
         Dim sr As IO.StreamReader
         Try
-            sr = New IO.StreamReader("dl\chara.txt", System.Text.Encoding.Default)
+            sr = New IO.StreamReader("dl/chara.txt", System.Text.Encoding.Default)
 
             Dim str As String = sr.ReadLine()
             Dim num As Short = 1
@@ -747,8 +747,8 @@ Module SanFuncs
         Finally
             sr.Close()
             'ダウンロードファイルの削除
-            If (IO.File.Exists("dl\chara.txt") = True) Then
-                IO.File.Delete("dl\chara.txt")
+            If (IO.File.Exists("dl/chara.txt") = True) Then
+                IO.File.Delete("dl/chara.txt")
             End If
         End Try
 
@@ -766,27 +766,27 @@ Module SanFuncs
 
         '取得 ----------------------------------------------------
         Try
-            f_download(ServerURL & "map.cgi", "dl\map.txt", "")
+            f_download(ServerURL & "map.cgi", "dl/map.txt", "")
         Catch ex As Exception
             MessageBox.Show("サーバーに接続できませんでした。")
             Exit Sub
         End Try
 
         If owChara_flag = True Then
-            If (IO.File.Exists("data\Log_chara.txt") = True) Then
-                IO.File.Delete("data\Log_chara.txt")
+            If (IO.File.Exists("data/Log_chara.txt") = True) Then
+                IO.File.Delete("data/Log_chara.txt")
             End If
         End If
 
         If owCountry_flag = True Then
-            If (IO.File.Exists("data\Log_country.txt") = True) Then
-                IO.File.Delete("data\Log_country.txt")
+            If (IO.File.Exists("data/Log_country.txt") = True) Then
+                IO.File.Delete("data/Log_country.txt")
             End If
         End If
 
         'ログをアペンドモードで開く
-        Dim fs_chara As IO.FileStream = IO.File.OpenWrite("data\Log_chara.txt")
-        Dim fs_country As IO.FileStream = IO.File.OpenWrite("data\Log_country.txt")
+        Dim fs_chara As IO.FileStream = IO.File.OpenWrite("data/Log_chara.txt")
+        Dim fs_country As IO.FileStream = IO.File.OpenWrite("data/Log_country.txt")
 
         ' The logs are written in Shift_JIS, while the download is read with the system default
         ' encoding.
@@ -800,7 +800,7 @@ Module SanFuncs
         '解析
         Dim sr As IO.StreamReader
         Try
-            sr = New IO.StreamReader("dl\map.txt", System.Text.Encoding.Default)
+            sr = New IO.StreamReader("dl/map.txt", System.Text.Encoding.Default)
 
             Dim str As String = sr.ReadLine()
             Dim num As Short = 1
@@ -862,14 +862,14 @@ Module SanFuncs
                         bufstr = bufstr.Substring(bufstr.IndexOf("・") + 1)
                         bufstr = bufstr.Substring(bufstr.IndexOf(">") + 1)
                         bufstr = bufstr.Substring(bufstr.IndexOf(">") + 1)
-                    End If
-                    bufstr = bufstr.Replace("</font>", "")
-                    bufstr = bufstr.Replace("</b>", "")
-                    bufstr = bufstr.Replace("<B>", "")
-                    bufstr = bufstr.Replace("</B>", "")
+                        bufstr = bufstr.Replace("</font>", "")
+                        bufstr = bufstr.Replace("</b>", "")
+                        bufstr = bufstr.Replace("<B>", "")
+                        bufstr = bufstr.Replace("</B>", "")
 
-                    sw_country.WriteLine(bufstr)
-                    sw_country.Flush()
+                        sw_country.WriteLine(bufstr)
+                        sw_country.Flush()
+                    End If
                 End If
 
                 If (str.IndexOf("MAP LOG") <> -1) Then		'マップログキャッチ
@@ -890,8 +890,8 @@ Module SanFuncs
         Finally
             sr.Close()
             'ダウンロードファイルの削除
-            If (IO.File.Exists("dl\country.txt") = True) Then
-                IO.File.Delete("dl\country.txt")
+            If (IO.File.Exists("dl/map.txt") = True) Then
+                IO.File.Delete("dl/map.txt")
             End If
 
             sw_chara.Close()
@@ -1106,7 +1106,7 @@ Module SanFuncs
     End Sub
     '見た目取説ファイルの保存
     Public Sub save_DesignINI()
-        XMLFuncs.DStoXML(DS_Design, "userdata\DesignINI.xml", "")
+        XMLFuncs.DStoXML(DS_Design, "userdata/DesignINI.xml", "")
     End Sub
 #End Region
 
