@@ -465,7 +465,7 @@ Public Class AppoSentence
         Call ListBox1.SetSelected(sIndex + 1, True)
     End Sub
 
-    Private Sub cmbCountry_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCountry.TextChanged
+    Private Sub cmbCountry_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCountry.TextChanged, cmbCountry.SelectedIndexChanged
         ' The combo is unbound before SanFuncs.Update_ListChara rebuilds SanConst.ListChara for
         ' the chosen country, then bound again so it shows the new list.
         cmbChara.DataSource = Nothing
