@@ -29,6 +29,7 @@ Public Class Time2
     Private Sub Time2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CheckDesignINI()
         Load_DesignINI()
+        Update_ListCountry()
         ComboBox1.DataSource = ListCountry
         input_chara()
         ' Setting CheckBox2 from the settings only raises CheckedChanged when the value changes
