@@ -26,6 +26,7 @@ Public Module GameServer
                 Dim stream As NetworkStream = client.GetStream()
                 Dim reader As New IO.StreamReader(stream, Text.Encoding.ASCII)
                 Dim requestLine As String = reader.ReadLine()
+                Console.WriteLine("GameServer: " & requestLine)
                 Dim header As String = requestLine
                 Do Until String.IsNullOrEmpty(header)
                     header = reader.ReadLine()
