@@ -21,6 +21,10 @@ Public Class TestEnv
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pages", name), Path.Combine(Pages, name))
         Next
         Directory.SetCurrentDirectory(Folder)
+        ' A fresh program starts with empty lists; SanInitialize reloads everything else.
+        For Each list As Collections.ArrayList In {ListCountry, ListCountryALL, ListChara}
+            list.Clear()
+        Next
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim server As New Threading.Thread(Sub() GameServer.Serve(listener, Pages))
