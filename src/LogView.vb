@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Downloads map.cgi through update_map on every opening and shows the two logs it writes: the map
-''' log (data\Log_chara.txt) and the history (data\Log_country.txt), both Shift_JIS.
+''' log (data/Log_chara.txt) and the history (data/Log_country.txt), both Shift_JIS.
 ''' </summary>
 Public Class LogView
 

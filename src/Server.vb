@@ -6,16 +6,14 @@ Imports System.Xml
 ''' by 全て更新.
 ''' </summary>
 Public Class Server
+    Private ReadOnly doc As New XmlDocument()
 
     Private Sub Server_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim doc As New XmlDocument()
         doc.Load(PATH_SanNetINI)
         ComboBox1.SelectedItem = doc.SelectSingleNode("/SanNetINI/AppINI/Server").InnerText
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim doc As New XmlDocument()
-        doc.Load(PATH_SanNetINI)
         doc.SelectSingleNode("/SanNetINI/AppINI/Server").InnerText = ComboBox1.Text
         doc.Save(PATH_SanNetINI)
         select_Server()
