@@ -33,7 +33,7 @@ Module StringFuncs
             ' call returns "bc".
             Do While num > 1
                 startIdx = str.IndexOf(str1) + str1.Length + 1
-                endIdx = str.IndexOf(str2, startIdx)
+                endIdx = str.IndexOf(str2, startIdx - 1)
                 str = str.Substring(endIdx + str2.Length)
                 num -= 1S
             Loop
@@ -82,7 +82,7 @@ Module StringFuncs
         Dim ret As String
         Dim startIdx As Integer = str.IndexOf(str1) + str1.Length + 1
 
-        endIdx = str.LastIndexOf(str2, startIdx - 1)
+        endIdx = str.LastIndexOf(str2)
         ret = StrGet(str, CShort(startIdx), CShort(endIdx))
 
         Return ret
