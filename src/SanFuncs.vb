@@ -841,7 +841,7 @@ Module SanFuncs
                         ' the font and bold tags. Example: `xx・<font c>A<B>b</B></font>` becomes
                         ' `Ab`.
                         bufstr = bufstr.Substring(bufstr.IndexOf("・") + 1)
-                        If bufstr(0) = "<" Then bufstr = bufstr.Substring(bufstr.IndexOf(">") + 1)
+                        If bufstr.StartsWith("<") Then bufstr = bufstr.Substring(bufstr.IndexOf(">") + 1)
 
                         bufstr = bufstr.Replace("</font>", "")
                         bufstr = bufstr.Replace("<B>", "")

@@ -13,4 +13,17 @@ Public Class LogViewTests
             Assert.False(File.Exists("dl/map.txt"))
         End Using
     End Sub
+
+    ''' <summary>A blank line, or one that ends at its ・, is written empty, and reading goes on.</summary>
+    <Fact>
+    Public Sub BlankMapLogLinesDoNotStopTheReading()
+        Using env As New TestEnv
+            env.StartMain()
+            env.WritePage("map.cgi", String.Join(vbLf, {"<HTML>", "<TD>MAP LOG", "", "●・", "●・<font c>A</font>", "</TD>", _
+                                                        "<TD>史記", "●・<font c><b>1年1月</b>B</font>", "</TD>", ""}))
+            Dim frm As LogView = env.Open(Of LogView)()
+            Assert.Equal({"", "", "A", ""}, frm.TextBox1.Text.Split({vbCrLf, vbLf}, StringSplitOptions.None))
+            Assert.Equal("1年1月B", frm.TextBox2.Text.Trim())
+        End Using
+    End Sub
 End Class
