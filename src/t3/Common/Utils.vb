@@ -182,9 +182,9 @@ Namespace t3.Common
             End If
 
             If watchClosing Then
-                ' Hooks the CancelEventArgs-based Closing event so a modeless form is hidden
+                ' Hooks the FormClosing event so a modeless form that the user closes is hidden
                 ' rather than destroyed, and it can be shown again.
-                AddHandler loadForm.Closing, AddressOf FormClosing
+                AddHandler loadForm.FormClosing, AddressOf FormClosing
             End If
 
             Return loadForm
@@ -200,14 +200,15 @@ Namespace t3.Common
 
         End Function
 
-        Private Shared Sub FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        Private Shared Sub FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
 
             Dim sf As Form = CType(sender, Form)
 
-            ' Hides and cancels only when no earlier handler cancelled and the form isn't modal,
-            ' so a form shown with ShowDialog closes normally. For example, a user closing a
-            ' modeless form leaves it hidden with this handler still attached.
-            If e.Cancel = False AndAlso sf.Modal = False Then
+            ' Hides and cancels only when no earlier handler cancelled, the form isn't modal and
+            ' the user closes it, so a form shown with ShowDialog, or closed with its owner or the
+            ' application, closes normally. For example, a user closing a modeless form leaves it
+            ' hidden with this handler still attached.
+            If e.Cancel = False AndAlso sf.Modal = False AndAlso e.CloseReason = CloseReason.UserClosing Then
 
                 With CType(sender, Form)
 
@@ -221,12 +222,12 @@ Namespace t3.Common
 
             Try
 
-                ' Cancel is still False here only for a modal form that nobody cancelled. That
-                ' close goes ahead, so the handler is detached, and exceptions while detaching are
+                ' Cancel is still False here only for a close that nobody cancelled. That close
+                ' goes ahead, so the handler is detached, and exceptions while detaching are
                 ' swallowed.
                 If e.Cancel = False Then
 
-                    RemoveHandler CType(sender, Form).Closing, AddressOf FormClosing
+                    RemoveHandler CType(sender, Form).FormClosing, AddressOf FormClosing
 
                 End If
 
