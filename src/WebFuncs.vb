@@ -26,7 +26,11 @@ Module WebFuncs
 
         client = New WebClient()
         '実体の保存場所にコピー
-        client.DownloadFile(url, savePath & saveName)
+        Try
+            client.DownloadFile(url, savePath & saveName)
+        Finally
+            client.Dispose()
+        End Try
 
     End Sub
 End Module
