@@ -26,7 +26,7 @@ Public Class AppoSentence
     'タイミング: 画面描画時
     '担当機能　: 登用文作成支援機能
     '概要　　　: イニシャライズを行う
-    Private Sub Laws_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AppoSentence_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '武将一覧初期化
         Call SanFuncs.Load_charaInfo()
         ' The country list is filled before being bound, so binding sets cmbCountry's text and

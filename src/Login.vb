@@ -207,7 +207,7 @@ Public Class Login
     ''' Handles MouseUp so a click that placed the caret still ends with the whole line selected,
     ''' ready to copy.
     ''' </summary>
-    Private Sub TextBox1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseUp
+    Private Sub TextBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseUp
         TextBox1.SelectAll()
     End Sub
 

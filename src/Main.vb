@@ -36,7 +36,7 @@ Public Class Main
     End Sub
 
     '国情報を更新
-    Private Sub btnUpCountry_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpCountry.Click
+    Private Sub btnUpCountry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpCountry.Click
         ' This calls the same update_chara routine as the btnUpChara handler. The two buttons
         ' differ only in the result message they show.
         Call update_chara()

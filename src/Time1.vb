@@ -16,7 +16,7 @@ Public Class Time1
     Public strForCopy As String = ""
     Public strForCopyWithTime As String = ""
 
-    Private Sub chara_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Time1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CheckBox1.Checked = True
 
         ' The country list is rebuilt before it is bound below, so the combo starts from current
@@ -225,7 +225,7 @@ Public Class Time1
     ''' MouseUp selects the text again after a click has placed the caret and cleared the selection
     ''' made on Enter.
     ''' </summary>
-    Private Sub TextBox1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseUp
+    Private Sub TextBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseUp
         TextBox1.SelectAll()
 
     End Sub
