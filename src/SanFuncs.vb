@@ -537,7 +537,7 @@ Module SanFuncs
 
     ''' <summary>
     ''' Downloads ranking.cgi and rebuilds two tables: DS_country, with one row per country header,
-    ''' and DS_Chara, with one row per character tagged with the country then held in sCount. It
+    ''' and DS_Chara, with one row per character tagged with the country then held in sCountry. It
     ''' saves both. Both are cleared before the download, so a failed download empties them in
     ''' memory only.
     ''' </summary>
@@ -583,7 +583,7 @@ Module SanFuncs
             Dim num As Short = 1
             ' Holds the name of the country section being read; every character row takes its 所属国
             ' from it.
-            Dim sCount As String = ""
+            Dim sCountry As String = ""
             ' True after a country header has been seen, meaning num is counting lines from that
             ' header.
             Dim chr_flag As Boolean = False
@@ -607,7 +607,7 @@ Module SanFuncs
                 End If
 
                 ' A header line: the text between `<B>` and `</font>` is the country name. It
-                ' becomes a new country row and the current sCount, and line counting starts.
+                ' becomes a new country row and the current sCountry, and line counting starts.
                 If (str.IndexOf("width=60%><TBODY>") <> -1) Then	'国判定
                     len = str.Length
 
@@ -618,10 +618,10 @@ Module SanFuncs
                     num2 = s1.IndexOf(en, (num1 - 1))
                     s1 = StrGetFindFirstToFirst(s1, st, en, 1)		'国名
 
-                    sCount = s1
+                    sCountry = s1
 
                     dr = dt.NewRow()
-                    dr("国名") = sCount
+                    dr("国名") = sCountry
 
                     dt.Rows.Add(dr)
 
@@ -643,7 +643,7 @@ Module SanFuncs
                     num2 = s1.IndexOf(en, num1)
 
                     dr = dt2.NewRow()
-                    dr("所属国") = sCount
+                    dr("所属国") = sCountry
 
                     If Not (num2 = -1) Then
                         dr("名前") = StrGetFindLastToFirst2(s1, st, en, 1)
@@ -662,7 +662,7 @@ Module SanFuncs
                     Do While Not (s1.IndexOf(sp) = -1)
 
                         dr = dt2.NewRow()
-                        dr("所属国") = sCount
+                        dr("所属国") = sCountry
 
                         num1 = s1.IndexOf(cm) + cm.Length + 1
                         num2 = s1.IndexOf(sp, (num1))
@@ -687,7 +687,7 @@ Module SanFuncs
                 ' The 無所属国 section lists its names on the third line after its header (num = 4)
                 ' rather than the fifth. The names are separated by single spaces, with no
                 ' parentheses.
-                If (sCount = "無所属国" And num = 4) Then
+                If (sCountry = "無所属国" And num = 4) Then
                     len = str.Length
 
                     Dim s1 As String = str
@@ -696,7 +696,7 @@ Module SanFuncs
                     num1 = s1.LastIndexOf(st) + st.Length + 1
                     num2 = s1.IndexOf(en, (num1 - 1))
                     dr = dt2.NewRow()
-                    dr("所属国") = sCount
+                    dr("所属国") = sCountry
 
                     If Not (num2 = -1) Then
                         ' The first name runs from after the last > to the next space. The loop
@@ -713,7 +713,7 @@ Module SanFuncs
                         dt2.Rows.Add(dr)
                         Do While s1.Length > 1
                             dr = dt2.NewRow()
-                            dr("所属国") = sCount
+                            dr("所属国") = sCountry
                             dr("名前") = s1.Substring(0, s1.IndexOf(" "))
                             s1 = s1.Substring(s1.IndexOf(" ") + 1)
 
@@ -805,7 +805,7 @@ Module SanFuncs
             Dim str As String = sr.ReadLine()
             Dim num As Short = 1
             Dim chara_flag As Boolean = False
-            Dim contry_flag As Boolean = False
+            Dim country_flag As Boolean = False
             Dim bufstr As String = ""
 
             '読み込みを続ける
@@ -852,9 +852,9 @@ Module SanFuncs
                     End If
                 End If
 
-                If contry_flag = True Then
+                If country_flag = True Then
                     If (str.IndexOf("</TD>") <> -1) Then
-                        contry_flag = False
+                        country_flag = False
                     Else
                         bufstr = str
                         ' Country log lines drop everything through the ・ and then through the
@@ -877,7 +877,7 @@ Module SanFuncs
                 End If
 
                 If (str.IndexOf("史記") <> -1) Then		'史記キャッチ
-                    contry_flag = True
+                    country_flag = True
                 End If
 
                 num += CType(1, Short)			'行の加算
