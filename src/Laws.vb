@@ -276,29 +276,29 @@ Public Class Laws
         sIndex = CShort(ListBox1.SelectedIndex)
         If sIndex <= 0 Then Exit Sub
 
-        Dim xmlTitleEle, xmlNaiyouEle As XmlElement
-        Dim xmlTitleText As String
-        Dim xmlNaiyouText As String
+        Dim xmlSelectedEle, xmlNeighbourEle As XmlElement
+        Dim xmlSelectedText As String
+        Dim xmlNeighbourText As String
 
-        ' Despite their names, in this block both element variables hold Title elements, of the
-        ' selected and the previous Item. The exchange relies on StringFuncs.changeStr altering
-        ' its two arguments; each value is then written back to the element it was read from.
-        xmlTitleEle = xmlLawsItemNodeList.Item(sIndex).Item("Title")
-        xmlTitleText = xmlTitleEle.InnerText
-        xmlNaiyouEle = xmlLawsItemNodeList.Item(sIndex - 1).Item("Title")
-        xmlNaiyouText = xmlNaiyouEle.InnerText
-        StringFuncs.changeStr(xmlTitleText, xmlNaiyouText)
-        xmlNaiyouEle.InnerText = xmlNaiyouText
-        xmlTitleEle.InnerText = xmlTitleText
+        ' The Title elements of the selected and the previous Item. The exchange relies on
+        ' StringFuncs.changeStr altering its two arguments; each value is then written back to the
+        ' element it was read from.
+        xmlSelectedEle = xmlLawsItemNodeList.Item(sIndex).Item("Title")
+        xmlSelectedText = xmlSelectedEle.InnerText
+        xmlNeighbourEle = xmlLawsItemNodeList.Item(sIndex - 1).Item("Title")
+        xmlNeighbourText = xmlNeighbourEle.InnerText
+        StringFuncs.changeStr(xmlSelectedText, xmlNeighbourText)
+        xmlNeighbourEle.InnerText = xmlNeighbourText
+        xmlSelectedEle.InnerText = xmlSelectedText
 
-        ' The same exchange for the Naiyou elements, with the variable roles reversed.
-        xmlNaiyouEle = xmlLawsItemNodeList.Item(sIndex).Item("Naiyou")
-        xmlNaiyouText = xmlNaiyouEle.InnerText
-        xmlTitleEle = xmlLawsItemNodeList.Item(sIndex - 1).Item("Naiyou")
-        xmlTitleText = xmlTitleEle.InnerText
-        StringFuncs.changeStr(xmlNaiyouText, xmlTitleText)
-        xmlTitleEle.InnerText = xmlTitleText
-        xmlNaiyouEle.InnerText = xmlNaiyouText
+        ' The same exchange for the Naiyou elements.
+        xmlSelectedEle = xmlLawsItemNodeList.Item(sIndex).Item("Naiyou")
+        xmlSelectedText = xmlSelectedEle.InnerText
+        xmlNeighbourEle = xmlLawsItemNodeList.Item(sIndex - 1).Item("Naiyou")
+        xmlNeighbourText = xmlNeighbourEle.InnerText
+        StringFuncs.changeStr(xmlSelectedText, xmlNeighbourText)
+        xmlNeighbourEle.InnerText = xmlNeighbourText
+        xmlSelectedEle.InnerText = xmlSelectedText
 
         ' XMLセーブ
         xmlDoc.Save(PATH_Laws)
@@ -317,27 +317,27 @@ Public Class Laws
         ' No selection or the last entry gives no move down.
         If sIndex = -1 OrElse sIndex = ListBox1.Items.Count - 1 Then Exit Sub
 
-        Dim xmlTitleEle, xmlNaiyouEle As XmlElement
-        Dim xmlTitleText As String
-        Dim xmlNaiyouText As String
+        Dim xmlSelectedEle, xmlNeighbourEle As XmlElement
+        Dim xmlSelectedText As String
+        Dim xmlNeighbourText As String
 
         ' Mirror of the up move, exchanging the Title and Naiyou text with the following Item
         ' instead of the previous one.
-        xmlTitleEle = xmlLawsItemNodeList.Item(sIndex).Item("Title")
-        xmlTitleText = xmlTitleEle.InnerText
-        xmlNaiyouEle = xmlLawsItemNodeList.Item(sIndex + 1).Item("Title")
-        xmlNaiyouText = xmlNaiyouEle.InnerText
-        StringFuncs.changeStr(xmlTitleText, xmlNaiyouText)
-        xmlNaiyouEle.InnerText = xmlNaiyouText
-        xmlTitleEle.InnerText = xmlTitleText
+        xmlSelectedEle = xmlLawsItemNodeList.Item(sIndex).Item("Title")
+        xmlSelectedText = xmlSelectedEle.InnerText
+        xmlNeighbourEle = xmlLawsItemNodeList.Item(sIndex + 1).Item("Title")
+        xmlNeighbourText = xmlNeighbourEle.InnerText
+        StringFuncs.changeStr(xmlSelectedText, xmlNeighbourText)
+        xmlNeighbourEle.InnerText = xmlNeighbourText
+        xmlSelectedEle.InnerText = xmlSelectedText
 
-        xmlNaiyouEle = xmlLawsItemNodeList.Item(sIndex).Item("Naiyou")
-        xmlNaiyouText = xmlNaiyouEle.InnerText
-        xmlTitleEle = xmlLawsItemNodeList.Item(sIndex + 1).Item("Naiyou")
-        xmlTitleText = xmlTitleEle.InnerText
-        StringFuncs.changeStr(xmlNaiyouText, xmlTitleText)
-        xmlTitleEle.InnerText = xmlTitleText
-        xmlNaiyouEle.InnerText = xmlNaiyouText
+        xmlSelectedEle = xmlLawsItemNodeList.Item(sIndex).Item("Naiyou")
+        xmlSelectedText = xmlSelectedEle.InnerText
+        xmlNeighbourEle = xmlLawsItemNodeList.Item(sIndex + 1).Item("Naiyou")
+        xmlNeighbourText = xmlNeighbourEle.InnerText
+        StringFuncs.changeStr(xmlSelectedText, xmlNeighbourText)
+        xmlNeighbourEle.InnerText = xmlNeighbourText
+        xmlSelectedEle.InnerText = xmlSelectedText
 
         ' XMLセーブ
         xmlDoc.Save(PATH_Laws)
