@@ -161,7 +161,7 @@ Public Class AppoSentence
     '概要     : テキストボックスをクリアする
     '**
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
-        TextBox2.Text = TextBox1.Text.Trim(ChrW(32), ChrW(12288))
+        TextBox2.Text = TextBox1.Text.Trim(" "c, "　"c)
         Call ClearGamen()
     End Sub
 

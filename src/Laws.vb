@@ -251,8 +251,8 @@ Public Class Laws
     End Sub
 
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
-        ' Key value 65 is the A key, so Ctrl+A selects the whole title.
-        If (e.Control) AndAlso (e.KeyValue = 65) Then
+        ' Ctrl+A selects the whole title.
+        If (e.Control) AndAlso (e.KeyValue = Keys.A) Then
             TextBox1.SelectAll()
         End If
     End Sub
@@ -263,7 +263,7 @@ Public Class Laws
 
     Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
         ' Ctrl+A selects the whole body text.
-        If (e.Control) AndAlso (e.KeyValue = 65) Then
+        If (e.Control) AndAlso (e.KeyValue = Keys.A) Then
             TextBox2.SelectAll()
         End If
     End Sub
