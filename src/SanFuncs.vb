@@ -513,7 +513,7 @@ Module SanFuncs
 
                 End If
 
-                num += CType(1, Short)			'行の加算
+                num += 1S			'行の加算
             End While
 
             '保存
@@ -733,7 +733,7 @@ Module SanFuncs
                 End If
 
                 If chr_flag = True Then
-                    num += CType(1, Short)		'カウント
+                    num += 1S		'カウント
                 End If
             End While
 
@@ -880,7 +880,7 @@ Module SanFuncs
                     country_flag = True
                 End If
 
-                num += CType(1, Short)			'行の加算
+                num += 1S			'行の加算
             End While
 
         Catch err As Exception

@@ -187,7 +187,7 @@ Public Class Time1
 
         ' Every timed entry ends in "、", so the trailing ones are trimmed. With no rows, the
         ' header ends in "：" and is left as it is.
-        Me.strForCopyWithTime = strForCopyWithTime.TrimEnd(CChar("、"))
+        Me.strForCopyWithTime = strForCopyWithTime.TrimEnd("、"c)
 
 
         If CheckBox1.Checked = True Then

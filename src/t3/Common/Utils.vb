@@ -154,7 +154,7 @@ Namespace t3.Common
             If create IsNot Nothing AndAlso TypeOf create Is IDisposable Then
 
                 Try
-                    With CType(create, IDisposable)
+                    With create
                         .Dispose()
                     End With
 
@@ -210,7 +210,7 @@ Namespace t3.Common
             ' hidden with this handler still attached.
             If e.Cancel = False AndAlso sf.Modal = False AndAlso e.CloseReason = CloseReason.UserClosing Then
 
-                With CType(sender, Form)
+                With sf
 
                     .Hide()
 
@@ -227,7 +227,7 @@ Namespace t3.Common
                 ' swallowed.
                 If e.Cancel = False Then
 
-                    RemoveHandler CType(sender, Form).FormClosing, AddressOf FormClosing
+                    RemoveHandler sf.FormClosing, AddressOf FormClosing
 
                 End If
 
@@ -491,7 +491,7 @@ Namespace t3.Common
                 Return str
             End If
             ' 0サプレスして戻す
-            Return Right(Format(Val(obj), str.PadLeft(intLength, CChar("0"))), intLength)
+            Return Right(Format(Val(obj), str.PadLeft(intLength, "0"c)), intLength)
 
         End Function
 
@@ -570,7 +570,7 @@ Namespace t3.Common
                 Return ret
             End If
             ' 0サプレスして戻す
-            Return Right(Format(Val(str), ret.PadLeft(intLength, CChar("0"))), intLength)
+            Return Right(Format(Val(str), ret.PadLeft(intLength, "0"c)), intLength)
 
         End Function
 
