@@ -223,7 +223,6 @@ Public Class AppoSentence
     '概要     : 登用文の新規登録を行う
     '**
     Sub ItemAdd()
-        Dim xnRoot As XmlElement = xmlDoc.DocumentElement
         Dim xe As XmlElement
         Dim xeTitle As XmlElement
         Dim xeNaiyou As XmlElement

@@ -154,11 +154,8 @@ Public Class Laws
     End Sub
 
     Public Sub ItemAdd()
-        Dim xmlRoot As XmlElement
         Dim xmlItemEle, xmlTitleEle, xmlNaiyouEle As XmlElement
         Dim xmlTitleText, xmlNaiyouText As XmlText
-
-        xmlRoot = xmlDoc.DocumentElement
 
         xmlItemEle = xmlDoc.CreateElement("Item")
         ' The new Item goes under the first Laws element, so entries keep their order of creation

@@ -205,11 +205,9 @@ Module SanFuncs
     End Sub
     Public Sub CheckAppINI()
         Dim doc As New XmlDocument()
-        Dim parentElem As XmlElement
         Dim parentNodes As XmlNodeList
 
         doc.Load(PATH_SanNetINI)
-        parentElem = doc.DocumentElement
 
         ' Item(0) below requires at least one AppINI directly under SanNetINI, which CheckINI
         ' guarantees. If there are several, only the first is checked and extended.
@@ -241,11 +239,9 @@ Module SanFuncs
     Public Sub CheckDesignINI()
 
         Dim doc As New XmlDocument()
-        Dim parentElem As XmlElement
         Dim parentNodes As XmlNodeList
 
         doc.Load(PATH_SanNetINI)
-        parentElem = doc.DocumentElement
 
         parentNodes = doc.SelectNodes("/SanNetINI/DesignINI")
 
@@ -435,10 +431,6 @@ Module SanFuncs
             ' This first line is only echoed to the console and never parsed, because the loop
             ' reads the next line before examining anything.
             Dim str As String = sr.ReadLine()
-            Dim num As Short = 1
-
-
-            Dim len As Long
 
             Dim s1 As String
             Dim num1 As Integer
@@ -462,8 +454,6 @@ Module SanFuncs
                 ' title="country">…</font>name &nbsp;` group from s1, until no `<a title="` is
                 ' left.
                 If (str.IndexOf("<a title") <> -1) Then
-                    len = str.Length
-
                     s1 = str
 
                     s2 = "<a title="""
@@ -512,8 +502,6 @@ Module SanFuncs
                     Loop
 
                 End If
-
-                num += 1S			'行の加算
             End While
 
             '保存
@@ -588,8 +576,6 @@ Module SanFuncs
             ' header.
             Dim chr_flag As Boolean = False
 
-            Dim len As Long
-
             Dim st As String
             Dim en As String
             Dim cm As String
@@ -609,13 +595,9 @@ Module SanFuncs
                 ' A header line: the text between `<B>` and `</font>` is the country name. It
                 ' becomes a new country row and the current sCountry, and line counting starts.
                 If (str.IndexOf("width=60%><TBODY>") <> -1) Then	'国判定
-                    len = str.Length
-
                     Dim s1 As String = str
                     st = "<B>"
                     en = "</font>"
-                    num1 = s1.IndexOf(st) + st.Length + 1
-                    num2 = s1.IndexOf(en, (num1 - 1))
                     s1 = StrGetFindFirstToFirst(s1, st, en, 1)		'国名
 
                     sCountry = s1
@@ -631,8 +613,6 @@ Module SanFuncs
                 ' Lines are counted from the header. The header line ends with num = 2, so num = 6
                 ' is the fifth line after it, the line that lists that country's characters.
                 If (num = 6) Then	 '名前検索
-                    len = str.Length
-
                     Dim s1 As String = str
                     st = ">"
                     en = "("
@@ -688,8 +668,6 @@ Module SanFuncs
                 ' rather than the fifth. The names are separated by single spaces, with no
                 ' parentheses.
                 If (sCountry = "無所属国" And num = 4) Then
-                    len = str.Length
-
                     Dim s1 As String = str
                     st = ">"
                     en = " "
@@ -803,7 +781,6 @@ Module SanFuncs
             sr = New IO.StreamReader("dl/map.txt", System.Text.Encoding.Default)
 
             Dim str As String = sr.ReadLine()
-            Dim num As Short = 1
             Dim chara_flag As Boolean = False
             Dim country_flag As Boolean = False
             Dim bufstr As String = ""
@@ -879,8 +856,6 @@ Module SanFuncs
                 If (str.IndexOf("史記") <> -1) Then		'史記キャッチ
                     country_flag = True
                 End If
-
-                num += 1S			'行の加算
             End While
 
         Catch err As Exception

@@ -67,7 +67,6 @@ Public Class Time2
         Dim outlist As New System.Xml.XmlDocument()
         outlist.Load(PATH_SanNetINI)
         Dim xNodeList1 As System.Xml.XmlNodeList
-        Dim xRoot As System.Xml.XmlElement = outlist.DocumentElement
         xNodeList1 = outlist.SelectNodes("/SanNetINI/DesignINI")
 
         strBuff1 = xNodeList1.Item(0).SelectSingleNode("時間前文字").InnerText
@@ -119,7 +118,6 @@ Public Class Time2
         Dim outlist As New System.Xml.XmlDocument()
         outlist.Load(PATH_SanNetINI)
         Dim xNodeList1 As System.Xml.XmlNodeList
-        Dim xRoot As System.Xml.XmlElement = outlist.DocumentElement
         xNodeList1 = outlist.SelectNodes("/SanNetINI/DesignINI")
 
         xNodeList1.Item(0).SelectSingleNode("時間前文字").InnerText = TextBox3.Text
@@ -355,7 +353,6 @@ Public Class Time2
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim result As DialogResult
-        Dim fileName As String
         With SaveFileDialog1
             .AddExtension = True
             .RestoreDirectory = True
@@ -375,18 +372,14 @@ Public Class Time2
         result = SaveFileDialog1.ShowDialog()
 
         If result = DialogResult.OK Then
-            fileName = Path.GetFullPath(SaveFileDialog1.FileName)
             ' Writes the current contents of TextBox1 rather than strFull, so hand edits made
             ' after building are saved.
-            saveFile(fileName)
-        Else
-            fileName = ""
+            saveFile(Path.GetFullPath(SaveFileDialog1.FileName))
         End If
     End Sub
 
     Public Sub saveFile(ByVal saveFilePath As String)
 
-        saveFilePath = saveFilePath
         ' Overwrites any existing file. Characters that Shift_JIS cannot represent are replaced by
         ' the encoding's default fallback.
         Dim sr As New StreamWriter(saveFilePath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
