@@ -435,11 +435,11 @@ Module SanFuncs
             Dim s1 As String
             Dim num1 As Integer
             Dim num2 As Integer
-            Dim s2 As String
-            Dim s3 As String
-            Dim s4 As String
-            Dim s5 As String
-            Dim s6 As String
+            Dim sTitleStart As String
+            Dim sTitleEnd As String
+            Dim sNameStart As String
+            Dim sNameEnd As String
+            Dim sCountry As String
 
             '読み込みを続ける
             While (str IsNot Nothing)
@@ -456,42 +456,42 @@ Module SanFuncs
                 If (str.IndexOf("<a title") <> -1) Then
                     s1 = str
 
-                    s2 = "<a title="""
-                    s3 = """>"
-                    s4 = "</font>"
-                    s5 = " &nbsp;"
+                    sTitleStart = "<a title="""
+                    sTitleEnd = """>"
+                    sNameStart = "</font>"
+                    sNameEnd = " &nbsp;"
 
-                    Do While Not (s1.IndexOf(s2) = -1)
+                    Do While Not (s1.IndexOf(sTitleStart) = -1)
 
                         dr = dt.NewRow()
 
                         ' num1 is one past the start of the title text, and num1 - 1 turns it back
                         ' into a zero-based search start. Example: if s1 begins `<a title="X">`,
-                        ' s2 is 10 characters long, so num1 = 11 and `">` is found at index 11. s1
-                        ' is then cut at 13, just after it.
-                        num1 = s1.IndexOf(s2) + s2.Length + 1
-                        num2 = s1.IndexOf(s3, (num1 - 1))
+                        ' sTitleStart is 10 characters long, so num1 = 11 and `">` is found at
+                        ' index 11. s1 is then cut at 13, just after it.
+                        num1 = s1.IndexOf(sTitleStart) + sTitleStart.Length + 1
+                        num2 = s1.IndexOf(sTitleEnd, (num1 - 1))
 
-                        s6 = StrGetFindFirstToFirst(s1, s2, s3, 1)      '所属国
+                        sCountry = StrGetFindFirstToFirst(s1, sTitleStart, sTitleEnd, 1)      '所属国
 
                         ' A bare 国 in the title is stored as 無所属国, the same label update_chara
                         ' uses for the section of characters with no country.
-                        If s6 = "国" Then
+                        If sCountry = "国" Then
                             dr("所属国") = "無所属国"
                         Else
-                            dr("所属国") = s6
+                            dr("所属国") = sCountry
                         End If
 
                         ' Cutting s1 after the country marker means the name search, and the next
                         ' loop test, only see text after the current player's country.
-                        s1 = s1.Substring(num2 + s3.Length)
+                        s1 = s1.Substring(num2 + sTitleEnd.Length)
 
-                        num1 = s1.IndexOf(s4) + s4.Length + 1
-                        num2 = s1.IndexOf(s5, (num1 - 1))
+                        num1 = s1.IndexOf(sNameStart) + sNameStart.Length + 1
+                        num2 = s1.IndexOf(sNameEnd, (num1 - 1))
 
-                        dr("名前") = StrGetFindFirstToFirst(s1, s4, s5, 1)    '名前
+                        dr("名前") = StrGetFindFirstToFirst(s1, sNameStart, sNameEnd, 1)    '名前
 
-                        s1 = s1.Substring(num2 + s5.Length)
+                        s1 = s1.Substring(num2 + sNameEnd.Length)
 
                         '追加データ
                         dr("更新時間") = ""

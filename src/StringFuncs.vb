@@ -264,16 +264,16 @@ Module StringFuncs
     ''' 文字列中の文字を数える
     ''' </summary>
     ''' <param name="str1">[in] 対象文字列</param>
-    ''' <param name="targetStrng">[in] 数える対象文字</param>
+    ''' <param name="targetString">[in] 数える対象文字</param>
     ''' <returns>数えた数</returns>
     ''' <remarks></remarks>
-    Public Function CountStr(ByVal str1 As String, ByVal targetStrng As String) As Integer
+    Public Function CountStr(ByVal str1 As String, ByVal targetString As String) As Integer
         Dim ret As Integer
 
         ' Counts non-overlapping matches from the length lost by removing them: "aaa" with "aa"
-        ' leaves "a", and (3 - 1) \ 2 = 1. An empty targetStrng makes Replace throw
+        ' leaves "a", and (3 - 1) \ 2 = 1. An empty targetString makes Replace throw
         ' ArgumentException.
-        ret = (str1.Length - str1.Replace(targetStrng, "").Length) \ targetStrng.Length
+        ret = (str1.Length - str1.Replace(targetString, "").Length) \ targetString.Length
 
         Return ret
     End Function

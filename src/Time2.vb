@@ -64,10 +64,10 @@ Public Class Time2
     ''' </summary>
     Public Sub Load_DesignINI()
         Dim strBuff1 As String
-        Dim outlist As New System.Xml.XmlDocument()
-        outlist.Load(PATH_SanNetINI)
+        Dim doc As New System.Xml.XmlDocument()
+        doc.Load(PATH_SanNetINI)
         Dim xNodeList1 As System.Xml.XmlNodeList
-        xNodeList1 = outlist.SelectNodes("/SanNetINI/DesignINI")
+        xNodeList1 = doc.SelectNodes("/SanNetINI/DesignINI")
 
         strBuff1 = xNodeList1.Item(0).SelectSingleNode("時間前文字").InnerText
         TextBox3.Text = strBuff1
@@ -115,10 +115,10 @@ Public Class Time2
     ''' content. Flags are written as ○/×, which Load_DesignINI reads back.
     ''' </summary>
     Public Sub save_Design()
-        Dim outlist As New System.Xml.XmlDocument()
-        outlist.Load(PATH_SanNetINI)
+        Dim doc As New System.Xml.XmlDocument()
+        doc.Load(PATH_SanNetINI)
         Dim xNodeList1 As System.Xml.XmlNodeList
-        xNodeList1 = outlist.SelectNodes("/SanNetINI/DesignINI")
+        xNodeList1 = doc.SelectNodes("/SanNetINI/DesignINI")
 
         xNodeList1.Item(0).SelectSingleNode("時間前文字").InnerText = TextBox3.Text
         xNodeList1.Item(0).SelectSingleNode("時間後文字").InnerText = TextBox4.Text
@@ -148,7 +148,7 @@ Public Class Time2
             xNodeList1.Item(0).SelectSingleNode("人望").InnerText = "×"
         End If
 
-        outlist.Save(PATH_SanNetINI)
+        doc.Save(PATH_SanNetINI)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -382,9 +382,9 @@ Public Class Time2
 
         ' Overwrites any existing file. Characters that Shift_JIS cannot represent are replaced by
         ' the encoding's default fallback.
-        Dim sr As New StreamWriter(saveFilePath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
-        sr.Write(TextBox1.Text)
-        sr.Close()
+        Dim sw As New StreamWriter(saveFilePath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
+        sw.Write(TextBox1.Text)
+        sw.Close()
 
     End Sub
 

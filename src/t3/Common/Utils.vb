@@ -53,30 +53,30 @@ Namespace t3.Common
         ''' <summary>
         ''' 既存のフォームに新しい値を入れます
         ''' </summary>
-        ''' <param name="owned">オーナ</param>
+        ''' <param name="owner">オーナ</param>
         ''' <param name="create">新規作成するフォーム</param>
         ''' <param name="createType">新規作成元</param>
         ''' <returns>新しいフォーム</returns>
         ''' <remarks></remarks>
         Public Shared Function NewForm( _
-          ByVal owned As System.Windows.Forms.Form, _
+          ByVal owner As System.Windows.Forms.Form, _
           ByVal create As System.Windows.Forms.Form, _
           ByVal createType As Type) As System.Windows.Forms.Form
 
-            Return NewForm(owned, create, createType, True)
+            Return NewForm(owner, create, createType, True)
 
         End Function
 
         ''' <summary>
         ''' 既存のフォームに新しい値を入れます
         ''' </summary>
-        ''' <param name="owned">オーナ</param>
+        ''' <param name="owner">オーナ</param>
         ''' <param name="create">新規作成するフォーム</param>
         ''' <param name="createType">新規作成元</param>
         ''' <returns>新しいフォーム</returns>
         ''' <remarks></remarks>
         Public Shared Function NewForm( _
-          ByVal owned As System.Windows.Forms.Form, _
+          ByVal owner As System.Windows.Forms.Form, _
           ByVal create As System.Windows.Forms.Form, _
           ByVal createType As Type, _
           ByVal watchClosing As Boolean) As System.Windows.Forms.Form
@@ -124,26 +124,26 @@ Namespace t3.Common
         End Function
 
         Public Shared Function CreateForm( _
-          ByVal owned As System.Windows.Forms.Form, _
+          ByVal owner As System.Windows.Forms.Form, _
           ByVal create As System.Windows.Forms.Form, _
           ByVal createType As Type) As System.Windows.Forms.Form
 
             ' Defaults watchClosing to True, so a modeless form is hidden instead of closed.
-            Return CreateForm(owned, create, createType, True)
+            Return CreateForm(owner, create, createType, True)
 
         End Function
 
         ''' <summary>
         ''' フォームを生成します。
         ''' </summary>
-        ''' <param name="owned">オーナー</param>
+        ''' <param name="owner">オーナー</param>
         ''' <param name="create">新規作成するフォーム</param>
         ''' <param name="watchClosing">隠すことができるフォームかどうか。trueを指定すると、
         ''' ビューのFormClosingイベントをフックし、終了を防止してかわりに隠すようにする。</param>
         ''' <returns>新しいフォーム</returns>
         ''' <remarks></remarks>
         Public Shared Function CreateForm( _
-          ByVal owned As System.Windows.Forms.Form, _
+          ByVal owner As System.Windows.Forms.Form, _
           ByVal create As System.Windows.Forms.Form, _
           ByVal createType As Type, _
           ByVal watchClosing As Boolean) As System.Windows.Forms.Form
@@ -170,12 +170,12 @@ Namespace t3.Common
             Dim loadForm As System.Windows.Forms.Form = CType(Activator.CreateInstance(createType), System.Windows.Forms.Form)
             ' The owner is set only once its window handle exists; an owner without a handle
             ' leaves the new form unowned.
-            If owned IsNot Nothing AndAlso owned.IsHandleCreated Then
+            If owner IsNot Nothing AndAlso owner.IsHandleCreated Then
 
                 With loadForm
 
                     'オーナーフォームの設定
-                    .Owner = owned
+                    .Owner = owner
 
                 End With
 
