@@ -59,14 +59,14 @@ Public Class AppoSentence
         '既存NODEの読込
         xmlAppoSentenceNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence)
         ' On a new or empty file the container element is created under the root, so later code
-        ' can always take Item(0) of the node list; the query at 398 finds it only if
+        ' can always take Item(0) of the node list; the query below finds it only if
         ' SanConst.Nodes_AppoSentence selects that element.
         If xmlAppoSentenceNodeList.Count = 0 Then
             xe = xmlDoc.CreateElement("AppoSentence")
             xnRoot.AppendChild(xe)
         End If
         xmlAppoSentenceNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence)
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         ' Saved even when nothing was added, so the file on disk keeps any container created
         ' above.
         xmlDoc.Save(SanConst.PATH_AppoSentence)
@@ -98,7 +98,7 @@ Public Class AppoSentence
         'NODESを再読込してリストボックスを構成する
         xmlAppoSentenceNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence)
         ' Re-queried because the old node list was built before the new Item was appended.
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         Call ListBox1_update()
         ' ItemAdd appends at the end, so the new entry is the last row; selecting it fires
         ' ItemLoad, which sets sIndex and reloads both text boxes from it.
@@ -124,7 +124,7 @@ Public Class AppoSentence
         xmlAppoSentenceNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence)
         ' Re-queried after the edit so the node list matches the saved document before the list
         ' row is renamed.
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         '更新処理をリストボックスにも反映する
         ListBox1.Items.Item(sIndex) = TextBox1.Text
     End Sub
@@ -147,7 +147,7 @@ Public Class AppoSentence
         ItemDelete()
         'NODESを再読込してリストボックスを構成する
         xmlAppoSentenceNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence)
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         ' The list is rebuilt from the fresh node list, so rows after the deleted one move up by
         ' one and their indexes stay aligned with the Items.
         Call ListBox1_update()
@@ -432,7 +432,7 @@ Public Class AppoSentence
         ' update fails.
         xmlDoc.Save(SanConst.PATH_AppoSentence)
         'DOMを再読込する
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         'リストボックスの項目の入れ替え
         Call StringFuncs.changeStr(ListBox1.Items(sIndex), ListBox1.Items(sIndex - 1))
         ' Selecting the new position fires ItemLoad, which moves sIndex and the text boxes with
@@ -457,7 +457,7 @@ Public Class AppoSentence
         Call StringFuncs.changeStr(xmlAppoSentenceItemNodeList.Item(sIndex).Item("Naiyou").InnerText, xmlAppoSentenceItemNodeList.Item(sIndex + 1).Item("Naiyou").InnerText)
         xmlDoc.Save(SanConst.PATH_AppoSentence)
         'DOMを再読込する
-        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/" & "Item")
+        xmlAppoSentenceItemNodeList = xmlDoc.SelectNodes(SanConst.Nodes_AppoSentence & "/Item")
         'リストボックスの項目の入れ替え
         Call StringFuncs.changeStr(ListBox1.Items(sIndex), ListBox1.Items(sIndex + 1))
         ' sIndex + 1 always exists here because the last row was rejected above.
